@@ -29,5 +29,50 @@ Namespace FBCA_Crosscert_Remover
         End Sub
 #End Region
 
+#Region "Input"
+        ''' <summary>
+        ''' Returns True when an option holds only the characters that options are made of:
+        ''' letters, "/", "-" and "?". The option arrives trimmed and upper-cased.
+        ''' </summary>
+        Private Function ValidateInput(ByVal p As String) As Boolean
+            Return Not p Like "*[!A-Z/?-]*"
+        End Function
+#End Region
+
+#Region "Certificate stores"
+        ''' <summary>
+        ''' Adds a certificate to a store unless the store holds it already and force is False.
+        ''' A failure is left to the caller.
+        ''' </summary>
+        Private Sub addCertToStore(ByVal certificate As X509Certificate2, ByVal storeName As StoreName, ByVal storeLocation As StoreLocation, ByVal force As Boolean, Optional ByVal label As String = "")
+            Dim store As New X509Store(storeName, storeLocation)
+            Dim name As String = certificate.Subject
+
+            If label <> "" Then
+                name = label & " (" & certificate.Subject & ")"
+            End If
+
+            store.Open(OpenFlags.ReadWrite)
+            Try
+                If force = False And store.Certificates.Find(X509FindType.FindByThumbprint, certificate.Thumbprint, False).Count > 0 Then
+                    Console.WriteLine("   Already in " & storeLocation.ToString() & " " & storeName.ToString() & " store: " & name)
+                Else
+                    store.Add(certificate)
+                    Console.WriteLine("   Added to " & storeLocation.ToString() & " " & storeName.ToString() & " store: " & name)
+                End If
+            Finally
+                store.Close()
+            End Try
+        End Sub
+
+        ''' <summary>
+        ''' Decodes a base64 DER certificate and adds it to a store. The label names it in the
+        ''' printed line.
+        ''' </summary>
+        Private Sub addB64toStore(ByVal base64 As String, ByVal storeName As StoreName, ByVal storeLocation As StoreLocation, ByVal label As String, ByVal force As Boolean)
+            addCertToStore(New X509Certificate2(Convert.FromBase64String(base64)), storeName, storeLocation, force, label)
+        End Sub
+#End Region
+
     End Module
 End Namespace
