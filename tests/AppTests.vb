@@ -14,7 +14,7 @@ Public Class AppTests
         "B46F34E364DF50D4D7165FC7A3AE9245113EBF37", "18A60D30A632F1CC44E014CCE2C9A61B01D03321"}
 
     Private Shared Function DodRoot2Cross(user As String) As X509Certificate2
-        Dim cross = CrossCert("CN=DoD Root CA 2, OU=PKI, OU=DoD, O=U.S. Government, C=US")
+        Dim cross = MakeCert("CN=DoD Root CA 2, OU=PKI, OU=DoD, O=U.S. Government, C=US", MakeCert("CN=Test Interoperability CA"))
         Put(UserStore(user, "Trust"), cross)
         Return cross
     End Function

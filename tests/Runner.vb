@@ -64,8 +64,4 @@ Public Module Runner
         Dim at = source.IndexOf("""" & start) + 1
         Return X509CertificateLoader.LoadCertificate(Convert.FromBase64String(source.Substring(at, source.IndexOf(""""c, at) - at)))
     End Function
-
-    Public Function CrossCert(subject As String) As X509Certificate2
-        Return MakeCert(subject, MakeCert("CN=Test Interoperability CA"))
-    End Function
 End Module
