@@ -120,6 +120,19 @@ Public Class AppTests
     End Sub
 
     <Fact>
+    Public Sub TurkishCultureReadsLowercaseOptionsAndKnowsCommonPolicy()
+        Dim user = NewUser()
+        Dim policy = MakeCert(CommonPolicy)
+        Put(UserStore(user, "Trust"), policy)
+        RunIn("tr_TR.UTF-8", App, user, "/silent", "/nododroot")
+        Assert.True(Holds(UserStore(user, "Disallowed"), policy.Thumbprint))
+
+        user = NewUser()
+        Put(UserStore(user, "Trust"), policy)
+        Assert.Contains("SKIPPED: Not untrusting", RunIn("tr_TR.UTF-8", App, user, "/s", "/nocpdisallow", "/nododroot").Output)
+    End Sub
+
+    <Fact>
     Public Sub DisallowUntrustsEveryReportedCertificate()
         Dim user = NewUser()
         Put(UserStore(user, "CA"), Listed("MIIFhjCCBG6gAwIBAgIBLjAN"))

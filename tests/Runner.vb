@@ -22,7 +22,13 @@ Public Module Runner
 
     ' Runs exe with a closed standard input and returns its exit code and all it printed.
     Public Function Run(exe As String, user As String, ParamArray args() As String) As (Code As Integer, Output As String)
+        Return RunIn(Nothing, exe, user, args)
+    End Function
+
+    ' The same, with LANG set to language unless it is Nothing.
+    Public Function RunIn(language As String, exe As String, user As String, ParamArray args() As String) As (Code As Integer, Output As String)
         Dim start As New ProcessStartInfo("mono") With {.RedirectStandardInput = True, .RedirectStandardOutput = True}
+        If language IsNot Nothing Then start.Environment("LANG") = language
         start.ArgumentList.Add(exe)
         For Each arg In args
             start.ArgumentList.Add(arg)

@@ -40,10 +40,10 @@ Partial Module CrossCertRemover
         ' Handle command-line options
         If args.Length > 0 Then
             For Each parameter As String In args
-                ' Trim and ToUpper make options case-insensitive and tolerant of surrounding
+                ' Trim and ToUpperInvariant make options case-insensitive and tolerant of surrounding
                 ' spaces, so " /s" and "/SILENT" both work. p is typed Object, so each =
                 ' comparison below is resolved at run time.
-                Dim p As Object = parameter.Trim().ToUpper()
+                Dim p As Object = parameter.Trim().ToUpperInvariant()
 
                 ' Check for invalid input
                 If Not ValidateInput(p) Then
@@ -559,7 +559,7 @@ Partial Module CrossCertRemover
                                 ' Remove cert if match was found, unless /LIST has been set
                                 If (listOnly = False) Then
                                     ' Determine whether to untrust the cert as well as removing it
-                                    If (disallow = True) Or ((("CN=COMMON POLICY, OU=FBCA, O=U.S. GOVERNMENT, C=US" = certificate.Issuer.ToUpper) And ("CN=COMMON POLICY, OU=FBCA, O=U.S. GOVERNMENT, C=US" = certificate.Subject.ToUpper))) Then
+                                    If (disallow = True) Or ((("CN=COMMON POLICY, OU=FBCA, O=U.S. GOVERNMENT, C=US" = certificate.Issuer.ToUpperInvariant) And ("CN=COMMON POLICY, OU=FBCA, O=U.S. GOVERNMENT, C=US" = certificate.Subject.ToUpperInvariant))) Then
                                         removeCert = True
                                     End If
 
@@ -570,7 +570,7 @@ Partial Module CrossCertRemover
                                     ' therefore wins over both /DISALLOW and the built-in rule. It
                                     ' only stops the Disallowed step: the certificate is still
                                     ' removed unless /NODELETE is given.
-                                    If (nocpdisallow = True And (("CN=COMMON POLICY, OU=FBCA, O=U.S. GOVERNMENT, C=US" = certificate.Issuer.ToUpper) And ("CN=COMMON POLICY, OU=FBCA, O=U.S. GOVERNMENT, C=US" = certificate.Subject.ToUpper))) Then
+                                    If (nocpdisallow = True And (("CN=COMMON POLICY, OU=FBCA, O=U.S. GOVERNMENT, C=US" = certificate.Issuer.ToUpperInvariant) And ("CN=COMMON POLICY, OU=FBCA, O=U.S. GOVERNMENT, C=US" = certificate.Subject.ToUpperInvariant))) Then
                                         Console.WriteLine("SKIPPED: Not untrusting certificate becuase /NOCPDISALLOW is specified.")
                                         removeCert = False
                                     End If

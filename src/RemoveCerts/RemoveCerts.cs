@@ -90,13 +90,13 @@ namespace RemoveCerts
                 {
                     // Switches are trimmed and compared case-insensitively, so "/s" and " /S "
                     // both work. Unknown arguments are ignored.
-                    if (argument.Trim().ToUpper() == "/S")
+                    if (argument.Trim().ToUpperInvariant() == "/S")
                     {
                         silent = true;
                     }
                     // The two extra thumbprints are only added when this switch is present; they
                     // go in ahead of the fixed list.
-                    if (argument.Trim().ToUpper() == "/COMMONPOLICY")
+                    if (argument.Trim().ToUpperInvariant() == "/COMMONPOLICY")
                     {
                         certsToRemove.Add("cb44a097857c45fa187ed952086cb9841f2d51b5");
                         certsToRemove.Add("76b76096dd145629ac7585d37063c1bc47861c8b");
