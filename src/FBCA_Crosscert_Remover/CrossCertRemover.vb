@@ -41,9 +41,8 @@ Partial Module CrossCertRemover
         If args.Length > 0 Then
             For Each parameter As String In args
                 ' Trim and ToUpperInvariant make options case-insensitive and tolerant of surrounding
-                ' spaces, so " /s" and "/SILENT" both work. p is typed Object, so each =
-                ' comparison below is resolved at run time.
-                Dim p As Object = parameter.Trim().ToUpperInvariant()
+                ' spaces, so " /s" and "/SILENT" both work.
+                Dim p As String = parameter.Trim().ToUpperInvariant()
 
                 ' Check for invalid input
                 If Not ValidateInput(p) Then
