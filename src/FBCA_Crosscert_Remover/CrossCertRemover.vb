@@ -382,15 +382,10 @@ Partial Module CrossCertRemover
 
         Try
             ' For each StoreLocation (LocalMachine, CurrentUser)
-            For Each store2 As Object In storeLocations
-                ' The list holds boxed enum values. Int turns each back into a number that
-                ' converts to StoreLocation. The same is done for StoreName below.
-                Dim sl As StoreLocation = Int(store2)
-
+            For Each location As StoreLocation In storeLocations
                 Try
                     ' For each StoreName in each StoreLocation
-                    For Each sn As Object In storeNames
-                        Dim sn2 As StoreName = Int(sn)
+                    For Each name As StoreName In storeNames
                         ' This is reset for every store, so the leading blank line before the
                         ' first finding and the "not found" ending both apply per store, not per
                         ' run.
@@ -405,7 +400,7 @@ Partial Module CrossCertRemover
 
                         Try
                             ' Open store with access to everything we can legally access
-                            store = New X509Store(sn2, sl)
+                            store = New X509Store(name, location)
                             ' MaxAllowed opens the store with the highest access the account has
                             ' instead of failing. Without administrator rights the LocalMachine
                             ' stores still open for reading, so they are searched, and removals
