@@ -251,7 +251,6 @@ Partial Module CrossCertRemover
         toBeAdded.Subject = "OU=Entrust, OU=FBCA, O=U.S. Government, C=US"
         targetCerts.Add(toBeAdded)
 
-        toBeAdded = New basicCert()
         ' The self-signed Common Policy certificate becomes a target only when /KEEPCP is absent.
         ' With /KEEPCP it is neither reported nor removed by this list.
         If (keepcp = False) Then
@@ -291,9 +290,9 @@ Partial Module CrossCertRemover
         End If
 
 
-        ' theResult is reused as the loop variable when matching certificates, so it holds the
+        ' targetCert is reused as the loop variable when matching certificates, so it holds the
         ' last entry checked after each certificate.
-        Dim theResult As basicCert = New basicCert()
+        Dim targetCert As basicCert
 
 
         If debug = True Then
@@ -446,9 +445,9 @@ Partial Module CrossCertRemover
                                 ' to True. Any exception during the comparisons ends matching for
                                 ' this certificate, keeps whatever addCert already holds, and
                                 ' moves on to the next certificate.
-                                For Each theResult In targetCerts
+                                For Each targetCert In targetCerts
                                     ' Remove cert if thumbprint matches (case insensitive)
-                                    If theResult.Thumbprint.ToUpper = certificate.Thumbprint.ToUpper Then
+                                    If targetCert.Thumbprint.ToUpper = certificate.Thumbprint.ToUpper Then
                                         ' The extra blank line is written only before the first
                                         ' finding in a store, to end the open "Searching" line.
                                         If displayedCert = False Then
@@ -456,19 +455,19 @@ Partial Module CrossCertRemover
                                         End If
 
                                         If (debug = True) Then
-                                            Console.WriteLine("----------------------------" & vbCrLf & "DEBUG: " & "Found matching thumbprint: " & theResult.Thumbprint.ToUpper)
+                                            Console.WriteLine("----------------------------" & vbCrLf & "DEBUG: " & "Found matching thumbprint: " & targetCert.Thumbprint.ToUpper)
                                         End If
 
                                         addCert = True
 
-                                    ElseIf (theResult.Issuer.ToUpper = certificate.Issuer.ToUpper And theResult.Subject.ToUpper = certificate.Subject.ToUpper) Then
+                                    ElseIf (targetCert.Issuer.ToUpper = certificate.Issuer.ToUpper And targetCert.Subject.ToUpper = certificate.Subject.ToUpper) Then
 
                                         'Check extended Cert matching (serial)
                                         ' Check Cert Issuer, then Cert Serial
-                                        If theResult.hasSerial = True Then
+                                        If targetCert.hasSerial = True Then
                                             ' Serials are compared as strings, case-insensitive.
                                             ' Leading zeros count, so "02FA" does not match "2FA".
-                                            If (theResult.Serial.ToUpper = certificate.SerialNumber.ToUpper) Then
+                                            If (targetCert.Serial.ToUpper = certificate.SerialNumber.ToUpper) Then
                                                 If displayedCert = False Then
                                                     Console.WriteLine()
                                                 End If
@@ -476,7 +475,7 @@ Partial Module CrossCertRemover
                                                 If (debug = True) Then
                                                     Console.WriteLine("----------------------------")
                                                     Console.WriteLine("DEBUG: Found matching Issuer/Subject/Serial: ")
-                                                    theResult.Display()
+                                                    targetCert.Display()
 
                                                 End If
                                                 addCert = True
@@ -492,8 +491,8 @@ Partial Module CrossCertRemover
                                             If debug = True Then
                                                 Console.WriteLine("----------------------------")
                                                 Console.WriteLine("DEBUG: Found matching Issuer/Subject: ")
-                                                Console.WriteLine("       Issuer: " & theResult.Issuer)
-                                                Console.WriteLine("      Subject: " & theResult.Subject)
+                                                Console.WriteLine("       Issuer: " & targetCert.Issuer)
+                                                Console.WriteLine("      Subject: " & targetCert.Subject)
 
                                             End If
                                             addCert = True
