@@ -7,8 +7,7 @@ namespace RemoveCerts
     /// <summary>
     /// FBCA cross-certificate removal tool
     /// </summary>
-    [Microsoft.VisualBasic.CompilerServices.StandardModule]
-    sealed class RemoveCerts
+    static class RemoveCerts
     {
         [STAThread]
         public static void Main(string[] args)
@@ -80,11 +79,7 @@ namespace RemoveCerts
             Console.WriteLine("the LocalMachine store.");
             Console.WriteLine();
 
-            certsToRemove = new ArrayList();
-            whichStores = new ArrayList();
-            whichLocations = new ArrayList();
-
-            if ((args.Length > 0))
+            if (args.Length > 0)
             {
                 foreach (var argument in args)
                 {
